@@ -110,8 +110,7 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub PluginWindowItemShowsItsFormInsideAndUncheckMenuItemUnchecksIt()
-        Dim game = GameCopy()
-        Using form = Start(game)
+        Using form = Start()
             Dim item = CType(form.WindowToolStripMenuItem.DropDownItems(0), ToolStripMenuItem)
             Assert.IsType(Of ToolStripSeparator)(form.WindowToolStripMenuItem.DropDownItems(1))
             item.PerformClick()
